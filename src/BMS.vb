@@ -89,7 +89,7 @@ Module BMS
         ' line and fails validation.
         MyComPort.DiscardInBuffer()
         Thread.Sleep(150)
-        Dim check As String = MyComPort.ReadExisting
+        Dim check As String = If(MyComPort.BytesToRead > 0, MyComPort.ReadExisting, "")
         Dim TryDev As String
         Dim kennung As Boolean
 

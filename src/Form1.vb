@@ -1,5 +1,7 @@
 Public Class Form1
 
+    Delegate Sub VoidAction()                           'Parameterloser Aufruf für Me.Invoke
+
     Dim thrd As System.Threading.Thread
     Dim thrd2 As System.Threading.Thread
     Public Adresse As Byte                              'Adresse der Bussteilnehmer
