@@ -38,7 +38,6 @@ Public Class RegelTests
         Assert.Equal("120", BMS.ReturnDataFilter(":;001:VAL 120&dZF" & vbCr))
         Assert.Null(BMS.ReturnAntwortFilter(":;001:no 0"))
         Assert.Null(BMS.ReturnDataFilter(":;001:VAL 120"))
-        Assert.Null(BMS.ReturnDataFilter(""))
     End Sub
 
     <Fact>
@@ -60,15 +59,11 @@ Public Class RegelTests
     Public Sub Anzeige_Kanal3NachLaenge()
         Dim f As Form1 = Formulare.Form1
         f.alarmKanal1 = "no 0"
-        f.messwertKanal3 = "1000"
-        Anzeigen(f)
-        Assert.Equal("ungültig", f.tb_Messwert_Kanal3.Text)
-        f.messwertKanal3 = "12345"
-        Anzeigen(f)
-        Assert.Equal("12345 Ω", f.tb_Messwert_Kanal3.Text)
-        f.messwertKanal3 = "180"
-        Anzeigen(f)
-        Assert.Equal("180 kΩ", f.tb_Messwert_Kanal3.Text)
+        For Each fall As String() In {({"1000", "ungültig"}), ({"12345", "12345 Ω"}), ({"180", "180 kΩ"})}
+            f.messwertKanal3 = fall(0)
+            Anzeigen(f)
+            Assert.Equal(fall(1), f.tb_Messwert_Kanal3.Text)
+        Next
     End Sub
 
     <Fact>

@@ -26,16 +26,6 @@ Namespace My.Resources
             End Get
         End Property
 
-        <Global.System.ComponentModel.EditorBrowsableAttribute(Global.System.ComponentModel.EditorBrowsableState.Advanced)> _
-        Friend Property Culture() As Global.System.Globalization.CultureInfo
-            Get
-                Return resourceCulture
-            End Get
-            Set(ByVal value As Global.System.Globalization.CultureInfo)
-                resourceCulture = value
-            End Set
-        End Property
-
         Friend ReadOnly Property Lormeren_color_LOGO_en_20091021() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Lormeren_color_LOGO_en_20091021", resourceCulture)
