@@ -68,9 +68,10 @@ Module Geraet
 
         Dim befehl As String = rahmen.Substring(trenner + 1, und - trenner - 1)
         Dim wert As String = ""
-        If befehl.Contains(" ") Then
-            wert = befehl.Substring(befehl.IndexOf(" "c) + 1)
-            befehl = befehl.Substring(0, befehl.IndexOf(" "c))
+        Dim leer As Integer = befehl.IndexOf(" "c)
+        If leer >= 0 Then
+            wert = befehl.Substring(leer + 1)
+            befehl = befehl.Substring(0, leer)
         End If
         Dim koerper As String = Inhalt(befehl, wert)
         If koerper Is Nothing Then Return Nothing
