@@ -104,6 +104,35 @@ Public Class AblaufTests
     End Sub
 
     <Fact>
+    Public Sub LogLoeschen_NeinBehaeltText_JaLeert()
+        Dim f As Form1 = Verbinden()
+        f.btn_Kanal1.PerformClick()
+        Assert.Contains("TRSH", f.tb_Log.Text)
+        Antworten("No")
+        f.btn_Log_loeschen.PerformClick()
+        Assert.Contains("TRSH", f.tb_Log.Text)
+
+        Antworten("Yes")
+        f.btn_Log_loeschen.PerformClick()
+        Assert.Equal("", f.tb_Log.Text)
+    End Sub
+
+    <Fact>
+    Public Sub LogSpeichern_AngebotenerNameSchreibtLog()
+        Dim f As Form1 = Verbinden()
+        f.btn_Kanal1.PerformClick()
+        Antworten("Save")
+        f.btn_Log_speichern.PerformClick()
+        Dim datei As String = f.SaveFileDialog1.FileName
+        Try
+            Assert.StartsWith("iso1685FR_Set_Log_" & Date.Today, IO.Path.GetFileName(datei))
+            Assert.Equal(f.tb_Log.Text & vbCrLf, IO.File.ReadAllText(datei))
+        Finally
+            IO.File.Delete(datei)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Trennen_SperrtGruppen_DanachWiederVerbinden()
         Dim f As Form1 = Verbinden()
         f.btn_Trennen.PerformClick()

@@ -41,6 +41,34 @@ Public MustInherit Class Hilfe
         GetType(Form1).Assembly.GetType("iso1685FR_Set_v2.BMS").GetField("Adresse", BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, adresse)
     End Sub
 
+    ''' <summary>
+    ''' Answers the next modal question or dialog as the user does: a timer, started before the
+    ''' click, finds the modal form and clicks its button with the given text.
+    ''' </summary>
+    Protected Shared Sub Antworten(ByVal knopfText As String)
+        Dim uhr As New Timer With {.Interval = 200}
+        AddHandler uhr.Tick, Sub()
+                                 For Each formular As Form In Application.OpenForms
+                                     Dim knopf As Button = KnopfSuchen(formular, knopfText)
+                                     If formular.Modal AndAlso knopf IsNot Nothing Then
+                                         uhr.Dispose()
+                                         knopf.PerformClick()
+                                         Exit For
+                                     End If
+                                 Next
+                             End Sub
+        uhr.Start()
+    End Sub
+
+    Private Shared Function KnopfSuchen(ByVal behaelter As Control, ByVal knopfText As String) As Button
+        For Each c As Control In behaelter.Controls
+            If TypeOf c Is Button AndAlso c.Text = knopfText Then Return c
+            Dim innen As Button = KnopfSuchen(c, knopfText)
+            If innen IsNot Nothing Then Return innen
+        Next
+        Return Nothing
+    End Function
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Dim f As Form1 = Formulare.m_Form1
         If f IsNot Nothing AndAlso f.btn_Trennen.Enabled Then

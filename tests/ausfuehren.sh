@@ -16,4 +16,4 @@ mono stubs/bin/Debug/net48/Geraet.exe port=$arbeit/geraet > "$GERAET_LOG" 2>&1 &
 sleep 1
 
 runner=${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe
-timeout 900 xvfb-run -a env LD_PRELOAD=$PWD/stubs/pty_leitung.so mono "$runner" tests/bin/Debug/net48/iso1685FR_Set_v2.Tests.dll -parallel none
+timeout 900 xvfb-run -a env LANG=de_DE.UTF-8 LD_PRELOAD=$PWD/stubs/pty_leitung.so mono "$runner" tests/bin/Debug/net48/iso1685FR_Set_v2.Tests.dll -parallel none
