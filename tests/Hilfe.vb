@@ -49,8 +49,9 @@ Public MustInherit Class Hilfe
         Dim uhr As New Timer With {.Interval = 200}
         AddHandler uhr.Tick, Sub()
                                  For Each formular As Form In Application.OpenForms
+                                     If Not formular.Modal Then Continue For
                                      Dim knopf As Button = KnopfSuchen(formular, knopfText)
-                                     If formular.Modal AndAlso knopf IsNot Nothing Then
+                                     If knopf IsNot Nothing Then
                                          uhr.Dispose()
                                          knopf.PerformClick()
                                          Exit For
