@@ -37,6 +37,7 @@ Module BMS
                 MsgBox("Es konnte keine Verbindung hergestellt werden.")
             End If
         Catch ex As Exception
+            Trennen()                       'Port nach einem Fehler wieder freigeben
             MsgBox(ex.Message, MsgBoxStyle.OkCancel, "Fehler")
             Verbinden = False
         End Try

@@ -286,9 +286,11 @@ Public Class Form1
                 Or (messwertKanal6 = "") Or (messwertKanal8 = "") Or (alarmKanal8 = "") Or _
                 (messwertKanal10 = "") Or (messwertKanal11 = "") Or (messwertKanal12 = "") Then            'es kam keine Antwort vom Gerät oder Verbindung zu instabil
                 Me.Invoke(New VoidAction(Sub() ToolStripStatusLabel1.BackColor = Color.OrangeRed))
-                ToolStripStatusLabel1.Text = "Keine Antwort vom Gerät"
+                Me.Invoke(New VoidAction(Sub() ToolStripStatusLabel1.Text = "Keine Antwort vom Gerät"))
                 verbindungUnterbrochen = True
             Else
+                ' Set before the display thread starts, so UpdateGUI reads this cycle's state.
+                verbindungUnterbrochen = False
                 ' A fresh display thread is started on each successful cycle. As a background
                 ' thread it does not keep the process alive after the form closes.
                 thrd2 = New System.Threading.Thread(AddressOf UpdateGUI)
@@ -296,7 +298,6 @@ Public Class Form1
                 thrd2.IsBackground = True
                 System.Threading.Thread.Sleep(50)
                 thrd2.Start()
-                verbindungUnterbrochen = False
 
             End If
         End While
@@ -611,10 +612,10 @@ Public Class Form1
         Dim Ce As Integer
         Dim Zan, Xc As Double
         Ce = 25
-        ' messwertKanal2 is text converted to a number here, so it must hold a number once
-        ' monitoring has run. A reading of 0 makes Xc infinite, and then the hysteresis warning in
-        ' Button15_Click never appears.
-        Zan = messwertKanal2 / (10 ^ 9)         'Wert in Farad
+        ' messwertKanal2 is text converted to a number here. An empty reading (no cycle yet, or no
+        ' answer) counts as 0, like a reading of 0: Xc is then infinite, and the hysteresis
+        ' warning in Button15_Click never appears.
+        If IsNumeric(messwertKanal2) Then Zan = messwertKanal2 / (10 ^ 9) 'Wert in Farad
         ' Capacitive reactance Xc = 1/(2π·Ce·C), where Ce = 25 and C is the channel-2 reading in
         ' farads, scaled to kΩ and rounded. Example: 100 nF gives 1/(2π·25·1e-7) = 63662 Ω, so Xc
         ' = 64.
@@ -674,8 +675,9 @@ Public Class Form1
                 Dim Xc As Double = XcBerechnen()
 
                 ' The limit is 73 % of Xc. With Xc = 64 the limit is 46.72, so 47 kΩ and above
-                ' asks for confirmation and 46 passes silently.
-                If Int(tb_neuerWert.Text) >= (Xc * 0.73) Then   'Aktivwert liegt bereits im Hysterseebereich / möglicher Alarmblock
+                ' asks for confirmation and 46 passes silently. A value that is no number gets no
+                ' warning and goes to the device as on the other channels.
+                If IsNumeric(tb_neuerWert.Text) AndAlso Int(tb_neuerWert.Text) >= (Xc * 0.73) Then   'Aktivwert liegt bereits im Hysterseebereich / möglicher Alarmblock
                     Dim warnText As String = "Der von Ihnen gewählte Ansprechwert Zan (" & tb_neuerWert.Text & " kOhm) liegt im Bereich der Hysterese. Das Gerät wird im Fehlerfall den Alarmzustand nicht eigenständig verlassen können (siehe Handbuch Kapitel 6.1.2)." & vbNewLine & _
                         vbNewLine & "Es wird ein Ansprechwert Zan ≤ " & Math.Round((Xc * 0.73)) & " kOhm empfohlen." & vbNewLine & _
                         vbNewLine & "Möchten Sie dennoch den Ansprechwert Zan auf " & tb_neuerWert.Text & " kOhm festlegen?"

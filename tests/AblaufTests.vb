@@ -66,6 +66,10 @@ Public Class AblaufTests
         Assert.Equal("Status: Ausgelöst über aktives Verfahren. Auslösewert = 120 kΩ", f.ToolStripStatusLabel1.Text)
         Assert.Equal(Color.OrangeRed, f.tb_Messwert_Kanal1.BackColor)
 
+        f.tb_neuerWert.Text = "abc"
+        f.Button15.PerformClick()
+        Assert.True(f.monitoring)
+
         f.tb_neuerWert.Text = "25"
         f.Button15.PerformClick()
         Assert.Equal("Aktueller Wert: 25 kΩ", f.lbl_Aktueller_Wert.Text)

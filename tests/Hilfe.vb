@@ -76,6 +76,7 @@ Public MustInherit Class Hilfe
             f.btn_Trennen.PerformClick()
             Warten(Function() False, 400)           'Überwachungsthread auslaufen lassen
         End If
+        Control.CheckForIllegalCrossThreadCalls = False
         Formulare.Form1 = Nothing
         Formulare.StartUp = Nothing
         BMS.Trennen()

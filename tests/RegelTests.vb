@@ -99,6 +99,7 @@ Public Class RegelTests
     Public Sub Ueberwachung_GeraetSchweigt_SperrtEingabegruppen()
         Dim f As Form1 = Verbinden()
         Assert.True(Warten(Function() f.ToolStripStatusLabel1.Text = "Status: kein Fehler im Netz."))
+        Control.CheckForIllegalCrossThreadCalls = True          'wie unter dem Debugger: Zugriff aus dem Überwachungsthread fällt auf
         AdresseSetzen(9)
         Assert.True(Warten(Function() f.ToolStripStatusLabel1.Text = "Keine Antwort vom Gerät", 8000))
         Assert.True(Warten(Function() Not f.GroupBox2.Enabled))
