@@ -291,15 +291,16 @@ Public Class Form1
             Else
                 ' Set before the display thread starts, so UpdateGUI reads this cycle's state.
                 verbindungUnterbrochen = False
-                ' A fresh display thread is started on each successful cycle. As a background
-                ' thread it does not keep the process alive after the form closes.
-                thrd2 = New System.Threading.Thread(AddressOf UpdateGUI)
-                thrd2.Priority = System.Threading.ThreadPriority.Lowest
-                thrd2.IsBackground = True
-                System.Threading.Thread.Sleep(50)
-                thrd2.Start()
-
             End If
+            ' A fresh display thread is started on each cycle, so a lost connection clears the
+            ' readings. As a background thread it does not keep the process alive after the
+            ' form closes.
+            thrd2 = New System.Threading.Thread(AddressOf UpdateGUI)
+            thrd2.Priority = System.Threading.ThreadPriority.Lowest
+            thrd2.IsBackground = True
+            System.Threading.Thread.Sleep(50)
+            thrd2.Start()
+
         End While
 
         ' The waiting handlers poll thrdAbort to learn that the bus is free again.
@@ -316,8 +317,10 @@ Public Class Form1
                 tb_Messwert_Kanal1.Invoke(New Action(Of String)(AddressOf UpdateGUI), messwertKanal1)
             Else
                 ' "no 0" is the only answer treated as alarm-free. Any other text, even an
-                ' unexpected one, colours the field red and sets the warning state.
-                If alarmKanal1 <> "no 0" Then                                                   'Warnung vor Alarm
+                ' unexpected one, colours the field red and sets the warning state. Without an
+                ' answer, colour, warning and the status "Keine Antwort vom Gerät" stay.
+                If verbindungUnterbrochen = True Then
+                ElseIf alarmKanal1 <> "no 0" Then                                                  'Warnung vor Alarm
                     tb_Messwert_Kanal1.BackColor = Color.OrangeRed
 
                     Dim art As String
