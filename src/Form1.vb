@@ -1,7 +1,5 @@
 Public Class Form1
 
-    Delegate Sub VoidAction()                           'Parameterloser Aufruf für Me.Invoke
-
     Dim thrd As System.Threading.Thread
     Dim thrd2 As System.Threading.Thread
     Public Adresse As Byte                              'Adresse der Bussteilnehmer
@@ -17,15 +15,15 @@ Public Class Form1
             ' while the connection is down.
             verbindungUnterbrochen1 = value
             If verbindungUnterbrochen = False Then
-                Me.Invoke(New VoidAction(Sub() GroupBox2.Enabled = True))   'Eingabegruppen 2, 3, 5 und 7 aktivieren/freigeben
-                Me.Invoke(New VoidAction(Sub() GroupBox3.Enabled = True))
-                Me.Invoke(New VoidAction(Sub() GroupBox5.Enabled = True))
-                Me.Invoke(New VoidAction(Sub() GroupBox7.Enabled = True))
+                Me.Invoke(New MethodInvoker(Sub() GroupBox2.Enabled = True))   'Eingabegruppen 2, 3, 5 und 7 aktivieren/freigeben
+                Me.Invoke(New MethodInvoker(Sub() GroupBox3.Enabled = True))
+                Me.Invoke(New MethodInvoker(Sub() GroupBox5.Enabled = True))
+                Me.Invoke(New MethodInvoker(Sub() GroupBox7.Enabled = True))
             ElseIf verbindungUnterbrochen = True Then       'BUS wurde getrennt oder Quittung nicht erhalten - Eingabegruppen 2, 3, 5 und 7 sperren
-                Me.Invoke(New VoidAction(Sub() GroupBox2.Enabled = False))
-                Me.Invoke(New VoidAction(Sub() GroupBox3.Enabled = False))
-                Me.Invoke(New VoidAction(Sub() GroupBox5.Enabled = False))
-                Me.Invoke(New VoidAction(Sub() GroupBox7.Enabled = False))
+                Me.Invoke(New MethodInvoker(Sub() GroupBox2.Enabled = False))
+                Me.Invoke(New MethodInvoker(Sub() GroupBox3.Enabled = False))
+                Me.Invoke(New MethodInvoker(Sub() GroupBox5.Enabled = False))
+                Me.Invoke(New MethodInvoker(Sub() GroupBox7.Enabled = False))
             End If
         End Set
     End Property
@@ -285,8 +283,8 @@ Public Class Form1
             If (alarmKanal1 = "") Or (messwertKanal1 = "") Or (messwertKanal2 = "") Or (messwertKanal3 = "") _
                 Or (messwertKanal6 = "") Or (messwertKanal8 = "") Or (alarmKanal8 = "") Or _
                 (messwertKanal10 = "") Or (messwertKanal11 = "") Or (messwertKanal12 = "") Then            'es kam keine Antwort vom Gerät oder Verbindung zu instabil
-                Me.Invoke(New VoidAction(Sub() ToolStripStatusLabel1.BackColor = Color.OrangeRed))
-                Me.Invoke(New VoidAction(Sub() ToolStripStatusLabel1.Text = "Keine Antwort vom Gerät"))
+                Me.Invoke(New MethodInvoker(Sub() ToolStripStatusLabel1.BackColor = Color.OrangeRed))
+                Me.Invoke(New MethodInvoker(Sub() ToolStripStatusLabel1.Text = "Keine Antwort vom Gerät"))
                 verbindungUnterbrochen = True
             Else
                 ' Set before the display thread starts, so UpdateGUI reads this cycle's state.
