@@ -114,10 +114,8 @@ Module BMS
     Public Function Senden(Befehl As String, Optional Value As String = "", Optional ShowLog As Boolean = True)
         Dim Adr As String
         Dim buff As String = ""
-        Dim t As Char = Chr(13)
         Dim Befehlquersumme As String
-        Dim KomplettBefehl1 As String
-        Dim returnWert As String
+        Dim KomplettBefehl As String
         ' Pads the address to three digits for 0–99: 5 gives ":;005", 12 gives ":;012".
         If Adresse > 9 Then
             Adr = ":;0"
@@ -131,17 +129,17 @@ Module BMS
                 ' The checksum covers everything up to and including "&". The CR is appended after
                 ' it as the frame end.
                 Befehlquersumme = ChecksummeBerechnen(Adr & Adresse & ":" & Befehl & "&")
-                KomplettBefehl1 = Adr & Adresse & ":" & Befehl & "&" & Befehlquersumme & t
+                KomplettBefehl = Adr & Adresse & ":" & Befehl & "&" & Befehlquersumme & ControlChars.Cr
             Case Else
                 Befehlquersumme = ChecksummeBerechnen(Adr & Adresse & ":" & Befehl & " " & Value & "&")
-                KomplettBefehl1 = Adr & Adresse & ":" & Befehl & " " & Value & "&" & Befehlquersumme & t
+                KomplettBefehl = Adr & Adresse & ":" & Befehl & " " & Value & "&" & Befehlquersumme & ControlChars.Cr
         End Select
-        Debug.Write(KomplettBefehl1)
+        Debug.Write(KomplettBefehl)
 
         If Not stopSenden Then
             Try
-                MyComPort.Write(KomplettBefehl1)
-                If ShowLog = True Then UICom.Log(KomplettBefehl1)
+                MyComPort.Write(KomplettBefehl)
+                If ShowLog = True Then UICom.Log(KomplettBefehl)
                 Thread.Sleep(50)
                 ' A timeout is swallowed, so buff stays "" and the caller gets an empty string.
                 buff = MyComPort.ReadLine
@@ -157,10 +155,9 @@ Module BMS
             End Try
         End If
 
-        returnWert = buff
         Dim x As Char
         Dim quersumme As Integer
-        For Each x In returnWert
+        For Each x In buff
             quersumme = quersumme + Asc(x)
         Next
         ' Integer assignment rounds, so a reply is kept only while its character codes total below
@@ -181,8 +178,6 @@ Module BMS
         ' throws and the function returns Nothing.
         Dim Pos1 As Byte = 6
         Dim Pos2 As Byte = InStr(ReturnData, "&")
-        Dim filterdData As String
-        Dim lng As Byte
         Try
             ReturnAntwortFilter = Mid(ReturnData, Pos1 + 1, CByte(Pos2 - Pos1) - 1)
         Catch ex As Exception
@@ -193,8 +188,6 @@ Module BMS
     Public Function ReturnDataFilter(ByVal ReturnData As String)
         Dim Pos1 As Byte
         Dim Pos2 As Byte
-        Dim filterdData As String
-        Dim lng As Byte
 
         Pos1 = InStr(ReturnData, " ")
         Pos2 = InStr(ReturnData, "&")
@@ -222,7 +215,6 @@ Module BMS
         Dim asciiInt As Integer
         Dim quersumme As Integer
         Dim x As Integer
-        Dim asciiString As String
         Dim Items As String = ""
         quersumme = 256
 
