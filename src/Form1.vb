@@ -249,33 +249,33 @@ Public Class Form1
     Sub UeberwachungDoWork()
         While monitoring = True
 
-            alarmKanal1 = BMS.ReturnAntwortFilter(BMS.Senden("ALM?", CStr(1), False))           'immer Überwachen Alarmwert & Messerte(Kan 1-3,6,8,10-12)
+            alarmKanal1 = BMS.ReturnAntwortFilter(BMS.Senden("ALM?", "1", False))           'immer Überwachen Alarmwert & Messerte(Kan 1-3,6,8,10-12)
             ' Checking after every exchange means a stop request frees the bus after at most one
             ' more request.
             If monitoring = False Then Exit While
-            messwertKanal1 = BMS.ReturnDataFilter(BMS.Senden("VAL?", CStr(1), False))
+            messwertKanal1 = BMS.ReturnDataFilter(BMS.Senden("VAL?", "1", False))
             If monitoring = False Then Exit While
-            messwertKanal2 = BMS.ReturnDataFilter(BMS.Senden("VAL?", CStr(2), False))
+            messwertKanal2 = BMS.ReturnDataFilter(BMS.Senden("VAL?", "2", False))
             If monitoring = False Then Exit While
-            messwertKanal3 = BMS.ReturnDataFilter(BMS.Senden("VAL?", CStr(3), False))
-            If monitoring = False Then Exit While
-
-            messwertKanal6 = BMS.ReturnDataFilter(BMS.Senden("VAL?", CStr(6), False))
+            messwertKanal3 = BMS.ReturnDataFilter(BMS.Senden("VAL?", "3", False))
             If monitoring = False Then Exit While
 
-            messwertKanal7 = BMS.ReturnDataFilter(BMS.Senden("ALM?", CStr(7), False))
+            messwertKanal6 = BMS.ReturnDataFilter(BMS.Senden("VAL?", "6", False))
             If monitoring = False Then Exit While
 
-            alarmKanal8 = BMS.ReturnAntwortFilter(BMS.Senden("ALM?", CStr(8), False))
-            If monitoring = False Then Exit While
-            messwertKanal8 = BMS.ReturnDataFilter(BMS.Senden("VAL?", CStr(8), False))
+            messwertKanal7 = BMS.ReturnDataFilter(BMS.Senden("ALM?", "7", False))
             If monitoring = False Then Exit While
 
-            messwertKanal10 = BMS.ReturnDataFilter(BMS.Senden("VAL?", CStr(10), False))
+            alarmKanal8 = BMS.ReturnAntwortFilter(BMS.Senden("ALM?", "8", False))
             If monitoring = False Then Exit While
-            messwertKanal11 = BMS.ReturnDataFilter(BMS.Senden("VAL?", CStr(11), False))
+            messwertKanal8 = BMS.ReturnDataFilter(BMS.Senden("VAL?", "8", False))
             If monitoring = False Then Exit While
-            messwertKanal12 = BMS.ReturnAntwortFilter(BMS.Senden("BTR?", CStr(12), False))
+
+            messwertKanal10 = BMS.ReturnDataFilter(BMS.Senden("VAL?", "10", False))
+            If monitoring = False Then Exit While
+            messwertKanal11 = BMS.ReturnDataFilter(BMS.Senden("VAL?", "11", False))
+            If monitoring = False Then Exit While
+            messwertKanal12 = BMS.ReturnAntwortFilter(BMS.Senden("BTR?", "12", False))
             If monitoring = False Then Exit While
 
             ' Channel 7 is not in this list, so a missing alarm-code answer alone does not count
