@@ -49,7 +49,7 @@ Partial Class Form1
         Me.tb_neuerWert = New System.Windows.Forms.TextBox()
         Me.Label16 = New System.Windows.Forms.Label()
         Me.lbl_Aktueller_Wert = New System.Windows.Forms.Label()
-        Me.Button15 = New System.Windows.Forms.Button()
+        Me.btn_Wert_ueberschreiben = New System.Windows.Forms.Button()
         Me.GroupBox4 = New System.Windows.Forms.GroupBox()
         Me.FlowLayoutPanel1 = New System.Windows.Forms.FlowLayoutPanel()
         Me.Label3 = New System.Windows.Forms.Label()
@@ -329,7 +329,7 @@ Partial Class Form1
         Me.GroupBox3.Controls.Add(Me.tb_neuerWert)
         Me.GroupBox3.Controls.Add(Me.Label16)
         Me.GroupBox3.Controls.Add(Me.lbl_Aktueller_Wert)
-        Me.GroupBox3.Controls.Add(Me.Button15)
+        Me.GroupBox3.Controls.Add(Me.btn_Wert_ueberschreiben)
         Me.GroupBox3.Location = New System.Drawing.Point(123, 273)
         Me.GroupBox3.Name = "GroupBox3"
         Me.GroupBox3.Size = New System.Drawing.Size(178, 100)
@@ -374,15 +374,15 @@ Partial Class Form1
         Me.lbl_Aktueller_Wert.TabIndex = 2
         Me.lbl_Aktueller_Wert.Text = "Aktueller Wert: "
         '
-        'Button15
+        'btn_Wert_ueberschreiben
         '
-        Me.Button15.Location = New System.Drawing.Point(9, 71)
-        Me.Button15.Name = "Button15"
-        Me.Button15.Size = New System.Drawing.Size(156, 23)
-        Me.Button15.TabIndex = 1
-        Me.Button15.TabStop = False
-        Me.Button15.Text = "Aktuellen Wert überschreiben"
-        Me.Button15.UseVisualStyleBackColor = True
+        Me.btn_Wert_ueberschreiben.Location = New System.Drawing.Point(9, 71)
+        Me.btn_Wert_ueberschreiben.Name = "btn_Wert_ueberschreiben"
+        Me.btn_Wert_ueberschreiben.Size = New System.Drawing.Size(156, 23)
+        Me.btn_Wert_ueberschreiben.TabIndex = 1
+        Me.btn_Wert_ueberschreiben.TabStop = False
+        Me.btn_Wert_ueberschreiben.Text = "Aktuellen Wert überschreiben"
+        Me.btn_Wert_ueberschreiben.UseVisualStyleBackColor = True
         '
         'GroupBox4
         '
@@ -887,7 +887,7 @@ Partial Class Form1
     Friend WithEvents btn_Kanal1 As System.Windows.Forms.Button
     Friend WithEvents btn_Kanal12 As System.Windows.Forms.Button
     Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
-    Friend WithEvents Button15 As System.Windows.Forms.Button
+    Friend WithEvents btn_Wert_ueberschreiben As System.Windows.Forms.Button
     Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
     Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
     Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox

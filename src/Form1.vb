@@ -615,7 +615,7 @@ Public Class Form1
         Ce = 25
         ' messwertKanal2 is text converted to a number here. An empty reading (no cycle yet, or no
         ' answer) counts as 0, like a reading of 0: Xc is then infinite, and the hysteresis
-        ' warning in Button15_Click never appears.
+        ' warning in btn_Wert_ueberschreiben_Click never appears.
         If IsNumeric(messwertKanal2) Then Zan = messwertKanal2 / (10 ^ 9) 'Wert in Farad
         ' Capacitive reactance Xc = 1/(2π·Ce·C), where Ce = 25 and C is the channel-2 reading in
         ' farads, scaled to kΩ and rounded. Example: 100 nF gives 1/(2π·25·1e-7) = 63662 Ω, so Xc
@@ -624,7 +624,7 @@ Public Class Form1
         XcBerechnen = Xc
     End Function
 
-    Private Sub Button15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button15.Click
+    Private Sub btn_Wert_ueberschreiben_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Wert_ueberschreiben.Click
         Dim Einheit As String = ""
         ' Channels 4, 10 and 11 have no unit.
         Select Case aktiverKanal
@@ -732,8 +732,8 @@ Public Class Form1
             End If
         End While
         BMS.Senden("DEFLT", "", True)
-        ' Resets the label to the bare prefix, so Button15 refuses to write until a channel is
-        ' read again.
+        ' Resets the label to the bare prefix, so btn_Wert_ueberschreiben refuses to write until a
+        ' channel is read again.
         lbl_Aktueller_Wert.Text = "Aktueller Wert: "
         UICom.Log("" & vbNewLine & "Werkseinstellungen wurden geladen.")
         Thread_starten()

@@ -59,7 +59,7 @@ Public Class AblaufTests
         Assert.True(Warten(Function() f.tb_Messwert_Kanal2.Text = "10 nF"))
         f.btn_Kanal1.PerformClick()
         f.tb_neuerWert.Text = "150"
-        f.Button15.PerformClick()
+        f.btn_Wert_ueberschreiben.PerformClick()
         Assert.Equal("Aktueller Wert: 150 kΩ", f.lbl_Aktueller_Wert.Text)
         Assert.False(f.PictureBox1.Visible)
         Assert.True(Warten(Function() f.ToolStripStatusLabel1.Text.Contains("aktives")))
@@ -67,11 +67,11 @@ Public Class AblaufTests
         Assert.Equal(Color.OrangeRed, f.tb_Messwert_Kanal1.BackColor)
 
         f.tb_neuerWert.Text = "abc"
-        f.Button15.PerformClick()
+        f.btn_Wert_ueberschreiben.PerformClick()
         Assert.True(f.monitoring)
 
         f.tb_neuerWert.Text = "25"
-        f.Button15.PerformClick()
+        f.btn_Wert_ueberschreiben.PerformClick()
         Assert.Equal("Aktueller Wert: 25 kΩ", f.lbl_Aktueller_Wert.Text)
     End Sub
 
@@ -97,7 +97,7 @@ Public Class AblaufTests
         Dim f As Form1 = Verbinden()
         f.btn_Kanal2.PerformClick()
         f.tb_neuerWert.Text = "30"
-        f.Button15.PerformClick()
+        f.btn_Wert_ueberschreiben.PerformClick()
         Assert.Equal("Aktueller Wert: 30 nF", f.lbl_Aktueller_Wert.Text)
 
         f.btn_Werkseinstellung.PerformClick()
