@@ -610,17 +610,17 @@ Public Class Form1
     End Sub
 
     Public Function XcBerechnen()
-        Dim Ce As Integer
-        Dim Zan, Xc As Double
-        Ce = 25
+        Dim Frequenz As Integer
+        Dim Ce, Xc As Double
+        Frequenz = 25
         ' messwertKanal2 is text converted to a number here. An empty reading (no cycle yet, or no
         ' answer) counts as 0, like a reading of 0: Xc is then infinite, and the hysteresis
         ' warning in btn_Wert_ueberschreiben_Click never appears.
-        If IsNumeric(messwertKanal2) Then Zan = messwertKanal2 / (10 ^ 9) 'Wert in Farad
-        ' Capacitive reactance Xc = 1/(2π·Ce·C), where Ce = 25 and C is the channel-2 reading in
+        If IsNumeric(messwertKanal2) Then Ce = messwertKanal2 / (10 ^ 9) 'Wert in Farad
+        ' Capacitive reactance Xc = 1/(2π·f·Ce) at f = 25 Hz, where Ce is the channel-2 reading in
         ' farads, scaled to kΩ and rounded. Example: 100 nF gives 1/(2π·25·1e-7) = 63662 Ω, so Xc
         ' = 64.
-        Xc = Math.Round((1 / (2 * Math.PI * Ce * Zan)) / 1000)
+        Xc = Math.Round((1 / (2 * Math.PI * Frequenz * Ce)) / 1000)
         XcBerechnen = Xc
     End Function
 
